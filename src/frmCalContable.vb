@@ -452,6 +452,7 @@ Public Class frmCalContable
                 ' and an entry of 15 give 30.
                 If indFila < 0 Then VarTot = VarTot * numero / 100
                 oper = "%"
+                If Parentesis Then oper = "(" & oper
             Case "="
                 ' "=" does nothing while a bracket is open. The bracket has to be closed first so
                 ' its result goes onto the main tape.
@@ -1301,7 +1302,7 @@ Public Class frmCalContable
             dgvNumeros.Rows.Insert((fila), 1)
 
             dgvNumeros.Item(0, fila).Value = dato
-            dgvNumeros.Item(1, fila).Value = 0
+            dgvNumeros.Item(1, fila).Value = 0.0
 
             Recalcular(fila)
         End If
@@ -1409,13 +1410,14 @@ Public Class frmCalContable
 #End Region
 
     ''' <summary>
-    ''' This splits at the last "\". For example, "C:\a\b.cal" gives Directorio "C:\a" and Archivo
-    ''' "b.cal". Without a "\" both arguments are left unchanged.
+    ''' This splits at the last path separator of the platform ("\" on Windows). For example,
+    ''' "C:\a\b.cal" gives Directorio "C:\a" and Archivo "b.cal". Without a separator both
+    ''' arguments are left unchanged.
     ''' </summary>
     Private Sub ArchivoDirectorio(ByRef Directorio As String, ByRef Archivo As String)
         Dim i As Integer = Directorio.Length - 1
         Do While i >= 0
-            If Directorio.Substring(i, 1) = "\" Then
+            If Directorio.Substring(i, 1) = Path.DirectorySeparatorChar Then
                 Archivo = Directorio.Substring(i + 1)
                 Directorio = Directorio.Substring(0, i)
                 Exit Sub
