@@ -5,6 +5,9 @@
 ''' KeyPress handling, and modal dialogs answered from a timer that ticks inside their loop.
 ''' </summary>
 Module Ayuda
+    ''' <summary>The separator row that each total writes, as Cinta shows it.</summary>
+    Public Const Raya As String = "= =============="
+
     Function Abrir() As frmCalContable
         Dim f As New frmCalContable
         Using Responder(Of frmCalAnuncio)(Sub(d) d.btnAceptar.PerformClick())

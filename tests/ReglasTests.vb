@@ -37,7 +37,7 @@ Public Class ReglasTests
         Teclear(f, "100+ 5+3* +=7+=")
         Elegir(f, 1)
         Teclear(f, "6+")
-        Assert.Equal("+ 100,00|(+ 6,00|(x 3,00|+ 18,00|= ==============|T 118,00|+ 7,00|= ==============|T 7,00", Cinta(f))
+        Assert.Equal("+ 100,00|(+ 6,00|(x 3,00|+ 18,00|" & Raya & "|T 118,00|+ 7,00|" & Raya & "|T 7,00", Cinta(f))
     End Sub
 
     <Fact>

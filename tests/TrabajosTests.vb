@@ -1,7 +1,5 @@
 ''' <summary>One test for each job of CalContable (shared/JOBS.md), through its own form.</summary>
 Public Class TrabajosTests
-    Const Raya As String = "= =============="
-
     <Fact>
     Sub Arranque_muestra_el_aviso_y_luego_la_calculadora_vacia()
         Dim f As New frmCalContable
