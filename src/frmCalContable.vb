@@ -156,6 +156,7 @@ Public Class frmCalContable
         dgvNumeros.GridColor = Color.White
 
         dgvNumeros.DefaultCellStyle.Padding = padding0
+        paddingSpc = New Padding(0, 0, 50, 0)
         dgvNumeros.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         dgvNumeros.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgvNumeros.Columns(1).DefaultCellStyle.Format = "N2"

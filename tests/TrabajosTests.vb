@@ -66,6 +66,7 @@ Public Class TrabajosTests
         Dim f = Abrir()
         Teclear(f, "100+ 5+3*")
         Assert.Equal("15,00", f.lblTotal.Text)
+        Assert.True(f.dgvNumeros.Rows(1).Cells(1).Style.Padding.Right > f.dgvNumeros.Rows(0).Cells(1).Style.Padding.Right)
         Teclear(f, "= +=")
         Assert.Equal("+ 100,00|(+ 5,00|(x 3,00|+ 15,00|" & Raya & "|T 115,00", Cinta(f))
     End Sub
