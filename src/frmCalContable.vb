@@ -212,10 +212,11 @@ Public Class frmCalContable
 #Region " Borrar "
     ''' <summary>
     ''' While no decimal has been typed the display ends in ",". For example, "123," becomes "12,"
-    ''' and "12,5" becomes "12,". Two characters or fewer, such as "5,", reset the entry to "0,".
+    ''' and "12,5" becomes "12,". Two characters or fewer besides the sign, such as "5," or "-5,",
+    ''' reset the entry to "0,".
     ''' </summary>
     Private Sub btnBorrarEntrada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrarEntrada.Click
-        If lblNumero.Text.Length > 2 Then
+        If lblNumero.Text.TrimStart("-"c).Length > 2 Then
             If lblNumero.Text.Substring(lblNumero.Text.Length - 1) = "," Then
                 lblNumero.Text = lblNumero.Text.Substring(0, lblNumero.Text.Length - 2)
                 lblNumero.Text &= ","

@@ -29,6 +29,8 @@ Public Class TrabajosTests
         Assert.Equal("-12,", f.lblNumero.Text)
         Teclear(f, "E")
         Assert.Equal("0,", f.lblNumero.Text)
+        Teclear(f, "5RD")
+        Assert.Equal("0,", f.lblNumero.Text)
     End Sub
 
     <Fact>
