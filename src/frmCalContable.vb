@@ -368,6 +368,9 @@ Public Class frmCalContable
         Dim oper As String = ""
         Dim indFila As Integer = -1
         Dim indFT As Integer
+        ' This local hides the bracket toggle, so the selected row's mode set below holds for this
+        ' key alone and the toggle stays as the user left it.
+        Dim Parentesis As Boolean = Me.Parentesis
 
         ' Count And True gives Count, since True is -1. The result is nonzero only when a row is
         ' selected and the key press was not Enter.
@@ -376,7 +379,7 @@ Public Class frmCalContable
         End If
 
         ' The selected row decides bracket mode, so editing a "(" row keeps it inside its bracket
-        ' whatever the toggle says.
+        ' whatever the toggle says, and editing a main-tape row keeps it out.
         If indFila >= 0 Then
             If dgvNumeros.Item(0, indFila).Value.ToString.Substring(0, 1) = "(" Then
                 Parentesis = True

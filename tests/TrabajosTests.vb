@@ -80,6 +80,10 @@ Public Class TrabajosTests
         Elegir(f, 0)
         Teclear(f, "5+1+")
         Assert.Equal("+ 5,00|+ 25,00|+ 26,00", Cinta(f, 2))
+        Teclear(f, " 2+ +")
+        Elegir(f, 3)
+        Teclear(f, "4+1+")
+        Assert.Equal("+ 5,00|+ 20,00|+ 1,00|(+ 4,00|+ 4,00|+ 1,00", Cinta(f))
     End Sub
 
     <Fact>
