@@ -735,6 +735,8 @@ Public Class frmCalContable
             stream = New FileStream(Archivo, FileMode.Open)
             br = New BinaryReader(stream)
             dgvNumeros.RowCount = 0
+            Total = 0
+            subTotal = 0
             fila = 0
 
             strfile = br.PeekChar
@@ -795,6 +797,7 @@ Public Class frmCalContable
             dgvNumeros.ClearSelection()
             dgvNumeros.Focus()
         Catch ex As Exception
+            If stream IsNot Nothing Then stream.Close()
             MsgBox("Se ha producido un Error al Cargar el Archivo")
             lblNumero.Text = "0,"
             lblTotal.Text = "0,"

@@ -182,9 +182,12 @@ Public Class TrabajosTests
         Teclear(f, "5+=")
         f.btnMemSuma.PerformClick()
         Assert.Equal(1, Paginas(f, f.btnImpNumeros))
+        Teclear(g, "7+")
         Assert.Equal(1, Paginas(f, f.btnImpMemorias))
     End Sub
 
+        Teclear(g, "1+")
+        Assert.Equal("1,00", g.lblTotal.Text)
     <Fact>
     Sub Configurar_decimales_y_totales()
         Dim f = Abrir()
