@@ -881,7 +881,7 @@ Public Class frmCalContable
             errTotal = True
         End If
 
-        ffd = fila
+        ffd = fila + 1
         For i = fila To 0 Step -1
             If dgvNumeros.Item(0, i).Value.ToString.Substring(0, 1) = "T" Then Exit For
             ffd = i
@@ -915,8 +915,8 @@ Public Class frmCalContable
                 P_Subtotal = FormatNumber(P_Subtotal, Decimales)
             Else
                 ' The bracket closes into this plain row, so its own stored amount is overwritten
-                ' by the bracket result before it is applied.
-                If PFila Then
+                ' by the bracket result before it is applied. A "=" separator keeps its text.
+                If PFila And dgvNumeros.Item(0, i).Value <> "=" Then
                     PFila = False
                     dgvNumeros.Item(1, i).Value = P_Subtotal
                     P_Subtotal = 0
@@ -1280,7 +1280,12 @@ Public Class frmCalContable
         If dato <> "T" And dato <> "=" Then
             dgvNumeros.Rows.RemoveAt(fila)
 
-            If dgvNumeros.RowCount > 0 Then Recalcular(fila)
+            If dgvNumeros.RowCount > 0 Then
+                Recalcular(fila)
+            Else
+                Total = 0
+                subTotal = 0
+            End If
             If dgvNumeros.CurrentCell IsNot Nothing Then
                 dato = CType(dgvNumeros.Item(0, dgvNumeros.CurrentCell.RowIndex).Value, String)
                 If dato = "T" Or dato = "=" Then dgvNumeros.ClearSelection()
@@ -1301,7 +1306,8 @@ Public Class frmCalContable
         If dgvNumeros.SelectedRows.Count > 0 Then
             fila = dgvNumeros.SelectedRows(0).Index
 
-            If dgvNumeros.Item(0, fila).Value.ToString.Substring(0, 1) = "(" Then
+            ' Above the row that closes a bracket run, the new row joins the run.
+            If dgvNumeros.Item(0, fila).Value.ToString.Substring(0, 1) = "(" Or (fila > 0 AndAlso dgvNumeros.Item(0, fila - 1).Value.ToString.Substring(0, 1) = "(") Then
                 dato = "(+"
             Else
                 dato = "+"

@@ -100,6 +100,23 @@ Public Class TrabajosTests
             f.btnSuprFila.PerformClick()
         Next
         Assert.Equal("+ 0,00|+ 20,00|" & Raya & "|T 20,00", Cinta(f))
+        Teclear(f, ChrW(27) & "5+")
+        Elegir(f, 4)
+        f.btnSuprFila.PerformClick()
+        Teclear(f, "2+")
+        Assert.Equal("+ 0,00|+ 20,00|" & Raya & "|T 20,00|+ 2,00", Cinta(f))
+        Assert.Equal("2,00", f.lblTotal.Text)
+        Teclear(f, "C5+")
+        Elegir(f, 0)
+        f.btnSuprFila.PerformClick()
+        Teclear(f, "2+")
+        Assert.Equal("2,00", f.lblTotal.Text)
+        Teclear(f, "C100+ 5+3* +=")
+        Elegir(f, 3)
+        f.btnInsFila.PerformClick()
+        Elegir(f, 4)
+        f.btnSuprFila.PerformClick()
+        Assert.Equal("+ 100,00|(+ 5,00|(x 3,00|(+ 0,00|" & Raya & "|T 100,00", Cinta(f))
     End Sub
 
     <Fact>
@@ -165,9 +182,12 @@ Public Class TrabajosTests
         Teclear(f, "10+20+=5+3-=")
         ConArchivo(f.btnGuardarArchivo, ruta)
         Dim g = Abrir()
+        Teclear(g, "7+")
         Assert.Null(ConArchivo(g.btnAbrirArchivo, ruta))
         Assert.Equal(Cinta(f), Cinta(g))
         Assert.Equal("+ 10,00|+ 30,00|" & Raya & "|T 30,00|+ 5,00|- 2,00|" & Raya & "|T 2,00", Cinta(g, 2))
+        Teclear(g, "1+")
+        Assert.Equal("1,00", g.lblTotal.Text)
         IO.File.WriteAllText(ruta, "no")
         Assert.Equal("Se ha producido un Error al Cargar el Archivo", ConArchivo(g.btnAbrirArchivo, ruta))
         Assert.Equal(0, g.dgvNumeros.RowCount)
@@ -182,12 +202,9 @@ Public Class TrabajosTests
         Teclear(f, "5+=")
         f.btnMemSuma.PerformClick()
         Assert.Equal(1, Paginas(f, f.btnImpNumeros))
-        Teclear(g, "7+")
         Assert.Equal(1, Paginas(f, f.btnImpMemorias))
     End Sub
 
-        Teclear(g, "1+")
-        Assert.Equal("1,00", g.lblTotal.Text)
     <Fact>
     Sub Configurar_decimales_y_totales()
         Dim f = Abrir()
