@@ -701,12 +701,10 @@ Public Class frmCalContable
         Dim sw As New StreamWriter(stream)
 
         Dim fila As Integer
-        Dim strtmp As String
 
         If dgvNumeros.RowCount = 0 Then Exit Sub
 
-        strtmp = "Cal.V2"
-        sw.WriteLine(strtmp)
+        sw.WriteLine("Cal.V2")
 
         For fila = 0 To dgvNumeros.RowCount - 1
             sw.WriteLine(dgvNumeros.Item(0, fila).Value)
@@ -723,9 +721,8 @@ Public Class frmCalContable
     ''' GrabarArchivoBin. Column 2 is not stored and is rebuilt by Recalcular(-1).
     ''' </summary>
     Private Sub CargarArchivoBin(ByVal Archivo As String)
-        Dim stream As FileStream
+        Dim stream As FileStream = Nothing
         Dim br As BinaryReader
-        Dim strfile As String
         Dim numero As Double
         Dim fila As Integer
         Dim strOp As String
@@ -739,7 +736,6 @@ Public Class frmCalContable
             subTotal = 0
             fila = 0
 
-            strfile = br.PeekChar
             strOp = br.ReadString 'Cal.V2
 
             Do While stream.Position < stream.Length
@@ -757,7 +753,7 @@ Public Class frmCalContable
                         dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Blue
                     End If
 
-                    dgvNumeros.Rows(dgvNumeros.RowCount - 1).Cells(1).Style.Padding = paddingSpc
+                    dgvNumeros.Rows(fila).Cells(1).Style.Padding = paddingSpc
 
                 Else
                     If strNum = "=" Then
@@ -825,15 +821,13 @@ Public Class frmCalContable
 
         Dim stream As FileStream
         Dim bw As BinaryWriter
-        Dim strfile As String
         Dim fila As Integer
 
         Try
             stream = New FileStream(Archivo, FileMode.Create)
             bw = New BinaryWriter(stream)
 
-            strfile = "Cal.V2"
-            bw.Write(strfile)
+            bw.Write("Cal.V2")
 
             For fila = 0 To dgvNumeros.RowCount - 1
                 bw.Write(dgvNumeros.Item(0, fila).Value)
@@ -864,7 +858,7 @@ Public Class frmCalContable
         Dim FinTotal As Boolean = False
         Dim maxFila As Integer
         Dim num As Double
-        Dim l, i, ffd As Integer
+        Dim i, ffd As Integer
         Dim oper, oper2
 
         maxFila = dgvNumeros.RowCount - 1
