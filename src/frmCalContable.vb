@@ -71,7 +71,7 @@ Public Class frmCalContable
     ''' mouse run the same logic.
     ''' </summary>
     Private Sub frmCalContable_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-    Select Case e.KeyChar
+        Select Case e.KeyChar
             Case "0"
                 btn0.PerformClick()
             Case "1"
@@ -106,25 +106,25 @@ Public Class frmCalContable
             Case "V", "v", "%"
                 btnOperCiento.PerformClick()
 
-            Case "=", Convert.ToChar(13)
-                If e.KeyChar = Convert.ToChar(13) Then EnterKey = True
+            Case "=", ControlChars.Cr
+                If e.KeyChar = ControlChars.Cr Then EnterKey = True
                 btnResultado.PerformClick()
             Case "C", "c"
                 btnBorrarTotal.PerformClick()
             Case "E", "e"
                 btnBorrarNumero.PerformClick()
-            ' Backspace (8) and "D" remove the last typed character.
-            Case "D", "d", Convert.ToChar(8)
+            ' Backspace and "D" remove the last typed character.
+            Case "D", "d", ControlChars.Back
                 btnBorrarEntrada.PerformClick()
             ' The space bar opens or closes a bracket.
-            Case Convert.ToChar(32)
+            Case " "c
                 btnParentesis.PerformClick()
             Case "R", "r"
                 btnSigno.PerformClick()
 
             ' Escape drops the row selection, so the next operator appends instead of rewriting a
             ' row.
-            Case Convert.ToChar(27)
+            Case ChrW(Keys.Escape)
                 dgvNumeros.ClearSelection()
             Case "S", "s"
                 Close()
