@@ -372,9 +372,8 @@ Public Class frmCalContable
         ' key alone and the toggle stays as the user left it.
         Dim Parentesis As Boolean = Me.Parentesis
 
-        ' Count And True gives Count, since True is -1. The result is nonzero only when a row is
-        ' selected and the key press was not Enter.
-        If dgvNumeros.SelectedRows.Count And (EnterKey = False) Then
+        ' A selected row is rewritten, unless the key press was Enter.
+        If dgvNumeros.SelectedRows.Count > 0 And Not EnterKey Then
             indFila = dgvNumeros.CurrentCell.RowIndex
         End If
 
