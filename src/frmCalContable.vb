@@ -724,8 +724,8 @@ Public Class frmCalContable
         Dim br As BinaryReader
         Dim numero As Double
         Dim fila As Integer
-        Dim strOp As String
-        Dim strNum As String
+        Dim strTexto As String
+        Dim strOper As String
 
         Try
             stream = New FileStream(Archivo, FileMode.Open)
@@ -735,18 +735,18 @@ Public Class frmCalContable
             subTotal = 0
             fila = 0
 
-            strOp = br.ReadString 'Cal.V2
+            strTexto = br.ReadString 'Cal.V2
 
             Do While stream.Position < stream.Length
 
-                strNum = br.ReadString
-                If strNum.Substring(0, 1) = "(" Then
+                strOper = br.ReadString
+                If strOper.Substring(0, 1) = "(" Then
                     numero = br.ReadDouble
                     dgvNumeros.Rows.Add()
                     fila = dgvNumeros.RowCount - 1
-                    dgvNumeros.Item(0, fila).Value = strNum
+                    dgvNumeros.Item(0, fila).Value = strOper
                     dgvNumeros.Item(1, fila).Value = numero
-                    If strNum = "(-" Then
+                    If strOper = "(-" Then
                         dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Red
                     Else
                         dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Blue
@@ -755,25 +755,25 @@ Public Class frmCalContable
                     dgvNumeros.Rows(fila).Cells(1).Style.Padding = paddingSpc
 
                 Else
-                    If strNum = "=" Then
-                        strOp = br.ReadString
+                    If strOper = "=" Then
+                        strTexto = br.ReadString
                         dgvNumeros.Rows.Add()
                         fila = dgvNumeros.RowCount - 1
-                        dgvNumeros.Item(0, fila).Value = strNum
-                        dgvNumeros.Item(1, fila).Value = strOp
-                        dgvNumeros.Item(2, fila).Value = strOp
+                        dgvNumeros.Item(0, fila).Value = strOper
+                        dgvNumeros.Item(1, fila).Value = strTexto
+                        dgvNumeros.Item(2, fila).Value = strTexto
                     Else
                         numero = br.ReadDouble
                         dgvNumeros.Rows.Add()
                         fila = dgvNumeros.RowCount - 1
-                        dgvNumeros.Item(0, fila).Value = strNum
+                        dgvNumeros.Item(0, fila).Value = strOper
                         dgvNumeros.Item(1, fila).Value = numero
                     End If
 
-                    If strNum = "T" Then
+                    If strOper = "T" Then
                         dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Green
                     Else
-                        If strNum = "-" Then
+                        If strOper = "-" Then
                             dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Red
                         Else
                             dgvNumeros.Rows(fila).DefaultCellStyle.ForeColor = Color.Blue
@@ -849,7 +849,7 @@ Public Class frmCalContable
     ''' the amount 15 and the running total 115.
     ''' </summary>
     Private Sub Recalcular(ByVal fila As Integer)
-        Dim errTotal As Boolean = False
+        Dim TodaLaCinta As Boolean = False
         Dim P_Subtotal As Double = 0
         Dim P_Total As Double = 0
         Dim PEntrada As Boolean = False
@@ -871,7 +871,7 @@ Public Class frmCalContable
         ' one.
         If fila < 0 Then
             fila = 0
-            errTotal = True
+            TodaLaCinta = True
         End If
 
         ffd = fila + 1
@@ -951,7 +951,7 @@ Public Class frmCalContable
                                         dgvNumeros.Item(2, i).Value = P_Total
                                         ' In the normal case only the edited block is rebuilt, and
                                         ' blocks below this "T" keep their figures.
-                                        If Not errTotal Then
+                                        If Not TodaLaCinta Then
                                             FinTotal = True
                                             Exit For
                                         Else
