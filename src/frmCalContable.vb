@@ -314,7 +314,7 @@ Public Class frmCalContable
     ''' decimal key they are appended, so "12,3" plus 4 gives "12,34".
     ''' </summary>
     Private Sub btn0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn0.Click, btn9.Click, btn8.Click, btn7.Click, btn6.Click, btn5.Click, btn4.Click, btn3.Click, btn2.Click, btn1.Click
-        Dim dato As Button = CType(sender, System.Windows.Forms.Button)
+        Dim dato As Button = CType(sender, Button)
         ' A display set from a number, such as a total, may lack the comma that the code below
         ' looks for.
         If lblNumero.Text.IndexOf(",") = -1 Then lblNumero.Text &= ","
@@ -390,8 +390,8 @@ Public Class frmCalContable
 
         Dim numero As Double = Convert.ToDouble(lblNumero.Text)
         If numero = 0 Then
-            If (dgvNumeros.RowCount) > 0 Then
-                dgvNumeros.FirstDisplayedScrollingRowIndex = (dgvNumeros.RowCount) - 1
+            If dgvNumeros.RowCount > 0 Then
+                dgvNumeros.FirstDisplayedScrollingRowIndex = dgvNumeros.RowCount - 1
             End If
             dgvNumeros.ClearSelection()
             dgvNumeros.Focus()
@@ -499,7 +499,7 @@ Public Class frmCalContable
                 indFT = indFila
             Else
                 dgvNumeros.Rows.Add()
-                indFT = (dgvNumeros.RowCount) - 1
+                indFT = dgvNumeros.RowCount - 1
             End If
 
             If (oper = "(-") Or (numero <= 0) Then
@@ -576,7 +576,7 @@ Public Class frmCalContable
                     indFT = indFila
                 Else
                     dgvNumeros.Rows.Add()
-                    indFT = (dgvNumeros.RowCount) - 1
+                    indFT = dgvNumeros.RowCount - 1
                 End If
 
                 If (oper = "-") Or (numero < 0) Then
@@ -659,7 +659,7 @@ Public Class frmCalContable
     ''' </summary>
     Private Sub CargarArchivo(ByVal Archivo As String)
         Dim stream As New FileStream(Archivo, FileMode.Open)
-        Dim sr As New System.IO.StreamReader(stream)
+        Dim sr As New StreamReader(stream)
 
         Dim strinp As String
         Dim strtmp As String
@@ -671,12 +671,12 @@ Public Class frmCalContable
             dgvNumeros.Rows.Add()
             strtmp = strinp.Substring(0, 1)
             If strtmp = "=" Then
-                dgvNumeros.Rows(((dgvNumeros.RowCount) - 1)).DefaultCellStyle.ForeColor = Color.Green
+                dgvNumeros.Rows(dgvNumeros.RowCount - 1).DefaultCellStyle.ForeColor = Color.Green
             Else
-                If (strtmp = "-") Then
-                    dgvNumeros.Rows(((dgvNumeros.RowCount) - 1)).DefaultCellStyle.ForeColor = Color.Red
+                If strtmp = "-" Then
+                    dgvNumeros.Rows(dgvNumeros.RowCount - 1).DefaultCellStyle.ForeColor = Color.Red
                 Else
-                    dgvNumeros.Rows(((dgvNumeros.RowCount) - 1)).DefaultCellStyle.ForeColor = Color.Blue
+                    dgvNumeros.Rows(dgvNumeros.RowCount - 1).DefaultCellStyle.ForeColor = Color.Blue
                 End If
             End If
 
@@ -1306,7 +1306,7 @@ Public Class frmCalContable
                 dato = "+"
             End If
 
-            dgvNumeros.Rows.Insert((fila), 1)
+            dgvNumeros.Rows.Insert(fila, 1)
 
             dgvNumeros.Item(0, fila).Value = dato
             dgvNumeros.Item(1, fila).Value = 0.0
@@ -1372,7 +1372,7 @@ Public Class frmCalContable
     ''' When on, shown as "M&lt;", each total is also added to memory through M+.
     ''' </summary>
     Private Sub btnMemIntro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMemIntro.Click
-        memAut = Not (memAut)
+        memAut = Not memAut
         If memAut Then
             btnMemIntro.Text = "M<"
         Else
