@@ -249,9 +249,8 @@ Public Class frmCalContable
 
 #Region " Direccionales (Borrar)"
     Private Sub dgvNumeros_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvNumeros.CellEndEdit
-        Dim x As Double = CType(dgvNumeros.Item(e.ColumnIndex, e.RowIndex).Value, Double)
-        Dim xx As String = x.ToString(strFormato)
-        dgvNumeros.Item(e.ColumnIndex, e.RowIndex).Value = xx
+        Dim numero As Double = CType(dgvNumeros.Item(e.ColumnIndex, e.RowIndex).Value, Double)
+        dgvNumeros.Item(e.ColumnIndex, e.RowIndex).Value = numero.ToString(strFormato)
     End Sub
 #End Region
 
